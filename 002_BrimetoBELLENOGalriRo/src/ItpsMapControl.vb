@@ -40,5 +40,6 @@ Public Interface ItpsMapControl
     Function getNumEntities(ByVal window As Extents, ByVal sLayerList() As String) As Integer
     Function getLayerFilterList() As String
     Function search(ByVal sLayer As String, ByVal sField As String, ByVal sSearch As String, ByVal bPanToFirstResult As Boolean) As String()
+    Function BellenoGetMapControl() As ESRI.ArcGIS.Controls.AxMapControl
 
 End Interface

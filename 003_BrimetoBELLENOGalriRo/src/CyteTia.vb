@@ -208,7 +208,7 @@ Partial Public Class CyteTia
     ''' As the default property, this lets callers write ctl(i) to read or set the visibility of
     ''' zero-based layer i.
     ''' </summary>
-    Default Public Property Visible(ByVal index As Integer) As Boolean Implements ItpsMapControl.Visible
+    Default Public Property Visible(ByVal index As Integer) As Boolean Implements ItpsMapControl.LayerVisibility
         Get
             Return ESRIMAP.Layer(index).Visible
         End Get
@@ -220,6 +220,54 @@ Partial Public Class CyteTia
     Public Sub deleteLayer(ByVal index As Integer) Implements ItpsMapControl.deleteLayer
         ESRIMAP.DeleteLayer(index)
     End Sub
+    ''' <summary>
+    ''' Returns the value of field sField of each feature of the feature layer sLayer whose value
+    ''' contains sSearch, ignoring case, in the layer's order. With bPanToFirstResult the view is
+    ''' centred on the first result, keeping its size.
+    ''' </summary>
+    Public Function search(ByVal sLayer As String, ByVal sField As String, ByVal sSearch As String, ByVal bPanToFirstResult As Boolean) As String() Implements ItpsMapControl.search
+        Dim oTable As ESRI.ArcGIS.Geodatabase.ITable
+        Dim oCursor As ESRI.ArcGIS.Geodatabase.ICursor
+        Dim oRow As ESRI.ArcGIS.Geodatabase.IRow
+        Dim oFirst As ESRI.ArcGIS.Geometry.IEnvelope = Nothing
+        Dim oEnv As ESRI.ArcGIS.Geometry.IEnvelope
+        Dim iLayer As Integer
+        Dim iField As Integer
+        Dim sValue As String
+        Dim dX As Double
+        Dim dY As Double
+        Dim sResults As New List(Of String)
+
+        For iLayer = 0 To ESRIMAP.LayerCount - 1
+            oTable = TryCast(ESRIMAP.Layer(iLayer), ESRI.ArcGIS.Carto.FeatureLayer)
+            If ESRIMAP.Layer(iLayer).Name = sLayer AndAlso Not (oTable Is Nothing) Then
+                iField = oTable.FindField(sField)
+                If iField >= 0 Then
+                    oCursor = oTable.Search(Nothing, False)
+                    oRow = oCursor.NextRow
+                    Do Until oRow Is Nothing
+                        sValue = CStr(oRow.Value(iField))
+                        If sValue.IndexOf(sSearch, StringComparison.OrdinalIgnoreCase) >= 0 Then
+                            If oFirst Is Nothing Then oFirst = CType(oRow, ESRI.ArcGIS.Geodatabase.IFeature).Extent
+                            sResults.Add(sValue)
+                        End If
+                        oRow = oCursor.NextRow
+                    Loop
+                End If
+                Exit For
+            End If
+        Next
+
+        If bPanToFirstResult AndAlso Not (oFirst Is Nothing) Then
+            oEnv = ESRIMAP.Extent
+            dX = (oFirst.LowerLeft.X + oFirst.UpperRight.X - oEnv.LowerLeft.X - oEnv.UpperRight.X) / 2
+            dY = (oFirst.LowerLeft.Y + oFirst.UpperRight.Y - oEnv.LowerLeft.Y - oEnv.UpperRight.Y) / 2
+            oEnv.PutCoords(oEnv.LowerLeft.X + dX, oEnv.LowerLeft.Y + dY, oEnv.UpperRight.X + dX, oEnv.UpperRight.Y + dY)
+            ESRIMAP.Extent = oEnv
+        End If
+        Return sResults.ToArray
+
+    End Function
     Public Function getEsriMapControl() As ESRI.ArcGIS.Controls.AxMapControl
         Return ESRIMAP
     End Function
