@@ -143,13 +143,13 @@ Partial Public Class CyteTia
                         'GroupLayers==========================================================
                         If Not bFeature Then
                             oGrpLayer = TryCast(oLayer, ESRI.ArcGIS.Carto.GroupLayer)
-                            ' Only direct children of the group are counted, and all of them count
-                            ' regardless of their own names.
+                            ' Only direct feature-layer children of the group are counted, and all of them
+                            ' count regardless of their own names; other kinds of child are skipped.
                             If Not (oGrpLayer Is Nothing) Then
                                 oComLayer = TryCast(oGrpLayer, ESRI.ArcGIS.Carto.ICompositeLayer)
 
                                 For iSub = 0 To oComLayer.Count - 1
-                                    oLayerSub = CType(oComLayer.Layer(iSub), ESRI.ArcGIS.Carto.FeatureLayer)
+                                    oLayerSub = TryCast(oComLayer.Layer(iSub), ESRI.ArcGIS.Carto.FeatureLayer)
                                     otableSub = TryCast(oLayerSub, ESRI.ArcGIS.Geodatabase.ITable)
                                     If Not (otableSub Is Nothing) Then
                                         lEntityCount = lEntityCount + otableSub.RowCount(oSpFilter)
