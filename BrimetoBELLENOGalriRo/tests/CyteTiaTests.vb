@@ -29,7 +29,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M1_LoadsLayerFilesAndMapDocuments()
+    Public Sub LoadsLayerFilesAndMapDocuments()
         Dim ctl As ItpsMapControl = NewMap(False)
         ctl.addLayerFromFile(Path.Combine(sSample, "parks.lyr"))
         ctl.addLayerFromFile(Path.Combine(sSample, "roads.lyr"))
@@ -44,7 +44,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M2_ReadsSetsAndDeletesLayers()
+    Public Sub ReadsSetsAndDeletesLayers()
         Dim ctl As ItpsMapControl = NewMap()
         Assert.True(ctl(1))
         ctl(1) = False
@@ -57,7 +57,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M3_ReportsFullAndCurrentExtents()
+    Public Sub ReportsFullAndCurrentExtents()
         Dim ctl As CyteTia = NewMap()
         ctl.search("roads", "NAME", "station", True)
         AssertExtents(New Double() {0, 0, 1000, 500}, ctl.getFullExtents)
@@ -65,7 +65,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M4_CountsFeaturesTouchingTheWindow()
+    Public Sub CountsFeaturesTouchingTheWindow()
         Dim ctl As ItpsMapControl = NewMap()
         Dim window As New ItpsMapControl.Extents(0, 0, 100, 100)
         ' High Street; Town Hall and Victoria Park, which touches the window's corner, of the group.
@@ -75,7 +75,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M5_SearchesAFieldAndPansToTheFirstResult()
+    Public Sub SearchesAFieldAndPansToTheFirstResult()
         Dim ctl As ItpsMapControl = NewMap()
         Assert.Equal(New String() {"Mill Road", "Station Road"}, ctl.search("roads", "NAME", "ROAD", False))
         AssertExtents(New Double() {0, 0, 1000, 500}, ctl.getCurrentExtents)
@@ -88,7 +88,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M6_LeftDragZoomsInAndRightClickZoomsOut()
+    Public Sub LeftDragZoomsInAndRightClickZoomsOut()
         Dim ctl As CyteTia = NewMap()
         Dim oSize As Drawing.Size = ctl.getEsriMapControl.ClientSize
         Mouse(ctl, "Down", MouseButtons.Left, 0, 0)
@@ -105,7 +105,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M6_MiddleDragPansAndRightDragPansThenZoomsOut()
+    Public Sub MiddleDragPansAndRightDragPansThenZoomsOut()
         Dim ctl As CyteTia = NewMap()
         Dim oSize As Drawing.Size = ctl.getEsriMapControl.ClientSize
         Mouse(ctl, "Down", MouseButtons.Middle, oSize.Width, 0)
@@ -121,7 +121,7 @@ Public Class CyteTiaTests
     End Sub
 
     <Fact>
-    Public Sub M7_M9_HandsTheHostItsFilterHelpAndMapControl()
+    Public Sub HandsTheHostItsFilterHelpAndMapControl()
         Dim ctl As CyteTia = NewMap()
         Assert.Contains("|*.mxd", ctl.getLayerFilterList)
         Assert.Same(ctl.getEsriMapControl, CType(ctl, ItpsMapControl).BellenoGetMapControl)
