@@ -4,7 +4,6 @@ Imports ESRI.ArcGIS.Geometry
 Imports ESRI.ArcGIS.Controls
 Imports ESRI.ArcGIS.Carto
 Imports System.Windows
-Imports SysGCS = System.Runtime.InteropServices
 Imports System.IO
 Imports System.Diagnostics
 
@@ -53,9 +52,7 @@ Partial Public Class CyteTia
         oEnv = Me.ESRIMAP.FullExtent
 
         Trace.WriteLine("ESRI Window=" & oEnv.LowerLeft.X.ToString & "," & oEnv.LowerLeft.Y.ToString & " ->" & oEnv.UpperRight.X.ToString & "," & oEnv.UpperRight.Y.ToString)
-        Dim extents As ItpsMapControl.Extents
-        extents = New ItpsMapControl.Extents(oEnv.LowerLeft.X, oEnv.LowerLeft.Y, oEnv.UpperRight.X, oEnv.UpperRight.Y)
-        Return extents
+        Return New ItpsMapControl.Extents(oEnv.LowerLeft.X, oEnv.LowerLeft.Y, oEnv.UpperRight.X, oEnv.UpperRight.Y)
 
 
     End Function
@@ -70,9 +67,7 @@ Partial Public Class CyteTia
         oEnv = Me.ESRIMAP.Extent
 
         Trace.WriteLine("ESRI Current Window=" & oEnv.LowerLeft.X.ToString & "," & oEnv.LowerLeft.Y.ToString & " ->" & oEnv.UpperRight.X.ToString & "," & oEnv.UpperRight.Y.ToString)
-        Dim extents As ItpsMapControl.Extents
-        extents = New ItpsMapControl.Extents(oEnv.LowerLeft.X, oEnv.LowerLeft.Y, oEnv.UpperRight.X, oEnv.UpperRight.Y)
-        Return extents
+        Return New ItpsMapControl.Extents(oEnv.LowerLeft.X, oEnv.LowerLeft.Y, oEnv.UpperRight.X, oEnv.UpperRight.Y)
 
     End Function
 
