@@ -528,7 +528,7 @@ namespace AxVDProLib5
         }
     }
 
-    #region Delagate Classes
+    #region Delegate Classes
 
     /// <summary>
     /// Each delegate pairs with one event on the host control. Every one takes the sender plus the
